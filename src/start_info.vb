@@ -1,0 +1,3 @@
+Public Class start_info
+
+End Class
