@@ -127,10 +127,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub RenamesComponentsButNotTopLevel()
         Dim r = Rename({"ISO-10303-21;", "DATA;",
-                            "#1=PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
-                            "#2=PRODUCT('Bolt','Bolt','',(#9));",
-                            "#3=PRODUCT('Nut','Nut','',(#9));",
-                            "#4=PRODUCT_DEFINITION_FORMATION('','',#2);", "ENDSEC;"}, "p_", "_s", True)
+                        "#1=PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
+                        "#2=PRODUCT('Bolt','Bolt','',(#9));",
+                        "#3=PRODUCT('Nut','Nut','',(#9));",
+                        "#4=PRODUCT_DEFINITION_FORMATION('','',#2);", "ENDSEC;"}, "p_", "_s", True)
         Assert.Equal({"ISO-10303-21;", "DATA;",
                       "#1=PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
                       "#2=PRODUCT('p_Bolt_s','Bolt','',(#9));",
@@ -145,7 +145,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub WithoutTopLevelMarkerShowsNoticeAndRenamesEveryNamedProduct()
         Dim r = Rename({"#1=PRODUCT('Assy','Assy','',(#9));", "#2=PRODUCT('','','',(#9));"},
-                           "p_", "", True)
+                       "p_", "", True)
         Assert.True(r.notice)
         Assert.Equal({"#1=PRODUCT('p_Assy','Assy','',(#9));", "#2=PRODUCT('','','',(#9));"}, r.saved)
     End Sub
@@ -153,7 +153,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub SpacedFormIsMatched()
         Dim r = Rename({"#1 = PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
-                            "#2 = PRODUCT('Bolt','Bolt','',(#9));"}, "", "_s", True)
+                        "#2 = PRODUCT('Bolt','Bolt','',(#9));"}, "", "_s", True)
         Assert.Equal({"#1 = PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
                       "#2 = PRODUCT('Bolt_s','Bolt','',(#9));"}, r.saved)
     End Sub
