@@ -19,7 +19,7 @@ Public Class Form1
             Dim fssrc As FileStream = Nothing
             Try
                 fssrc = New FileStream(stp_file, FileMode.Open, FileAccess.Read)
-            Catch ex As UnauthorizedAccessException
+            Catch ex As Exception When TypeOf ex Is UnauthorizedAccessException OrElse TypeOf ex Is IOException
                 MessageBox.Show(stp_file & " kann nicht geöffnet werden." & ControlChars.Lf & "Bitte stellen Sie sicher, daß Sie Leserechte für die STEP- Datei besitzen.", "Datei nicht lesbar", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End Try
@@ -35,7 +35,7 @@ Public Class Form1
             Dim AssyComponent As String = "=PRODUCT("
             Dim TopLevelComponent As String = "'TOP_LEVEL_ASSEMBLY_PART'"
             Dim strFound As Boolean = False
-            Do
+            Do Until srcstream.EndOfStream = True
                 srcLine = srcstream.ReadLine()
                 ' If several lines carry the top-level marker, the last one read sets tlName.
                 If srcLine.Contains(TopLevelComponent) Then
@@ -49,18 +49,17 @@ Public Class Form1
                     AssyComponent = "= PRODUCT("
                 End If
 
-            Loop Until srcstream.EndOfStream = True
+            Loop
             ' This is only a notice. tlName stays empty and processing goes on, so every product
             ' with a non-empty name is renamed.
             If tlName.Length = 0 Then MessageBox.Show("Kein " & TopLevelComponent & " gefunden.", "Hinweis", MessageBoxButtons.OK, MessageBoxIcon.Information)
             fssrc.Position = 0
-            Do
+            Do Until srcstream.EndOfStream = True
                 srcLine = srcstream.ReadLine()
                 If srcLine.Contains(AssyComponent) Then
                     lst_log.Items.Add("Old line " & srcLine)
-                    ' Any product whose name is contained in the top-level name is left unchanged,
-                    ' not just an exact match.
-                    If tlName.Contains(get_first_string(srcLine)) = False Then
+                    ' Only the product named exactly as the top-level assembly is left unchanged.
+                    If tlName.Equals(get_first_string(srcLine)) = False Then
                         Dim i1 As Short = CShort(srcLine.IndexOf("'"))
                         Dim i2 As Short = CShort(srcLine.IndexOf("'", i1 + 1))
                         ' The suffix goes in first so that i1 still points at the opening quote.
@@ -72,7 +71,7 @@ Public Class Form1
                 End If
                 tempstream.WriteLine(srcLine)
 
-            Loop Until srcstream.EndOfStream = True
+            Loop
             fstemp.Flush()
             srcstream.Close()
             tempstream.Close()

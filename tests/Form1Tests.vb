@@ -130,11 +130,13 @@ Public Class Form1Tests
                         "#1=PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
                         "#2=PRODUCT('Bolt','Bolt','',(#9));",
                         "#3=PRODUCT('Nut','Nut','',(#9));",
+                        "#5=PRODUCT('Ass','Ass','',(#9));",
                         "#4=PRODUCT_DEFINITION_FORMATION('','',#2);", "ENDSEC;"}, "p_", "_s", True)
         Assert.Equal({"ISO-10303-21;", "DATA;",
                       "#1=PRODUCT('Assy','Assy','TOP_LEVEL_ASSEMBLY_PART',(#9));",
                       "#2=PRODUCT('p_Bolt_s','Bolt','',(#9));",
                       "#3=PRODUCT('p_Nut_s','Nut','',(#9));",
+                      "#5=PRODUCT('p_Ass_s','Ass','',(#9));",
                       "#4=PRODUCT_DEFINITION_FORMATION('','',#2);", "ENDSEC;"}, r.saved)
         Assert.False(r.notice)
         Assert.Contains(r.log, Function(l) l.StartsWith("TopLevel ") AndAlso l.EndsWith("TLName Assy"))
