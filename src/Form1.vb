@@ -40,7 +40,7 @@ Public Class Form1
                 ' If several lines carry the top-level marker, the last one read sets tlName.
                 If srcLine.Contains(TopLevelComponent) Then
                     tlName = get_first_string(srcLine)
-                    lst_log.Items.Add("TopLevel " & srcLine & "" & ControlChars.Tab & "TLName " & tlName)
+                    lst_log.Items.Add("TopLevel " & srcLine & ControlChars.Tab & "TLName " & tlName)
                 End If
                 ' Only the first line containing " = " is checked, and it switches the match to
                 ' the spaced form "= PRODUCT(" for the whole file.
@@ -60,8 +60,8 @@ Public Class Form1
                     lst_log.Items.Add("Old line " & srcLine)
                     ' Only the product named exactly as the top-level assembly is left unchanged.
                     If tlName.Equals(get_first_string(srcLine)) = False Then
-                        Dim i1 As Short = CShort(srcLine.IndexOf("'"))
-                        Dim i2 As Short = CShort(srcLine.IndexOf("'", i1 + 1))
+                        Dim i1 As Short = srcLine.IndexOf("'")
+                        Dim i2 As Short = srcLine.IndexOf("'", i1 + 1)
                         ' The suffix goes in first so that i1 still points at the opening quote.
                         ' For 'A1' with i1=11 and i2=14, suffix "_s" at 14 and prefix "p_" at 12
                         ' give 'p_A1_s'.
